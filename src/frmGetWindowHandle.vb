@@ -54,7 +54,10 @@ Public Class frmGetWindowHandle
         r = GetAsyncKeyState(1) = 0     'Kontrolle, ob die Maustaste immer noch gedrückt ist.
         If r Then           'Maustaste ist nicht mehr gedrückt
             Timer.Enabled = False
+            ' The bullseye cursor that MouseDown created is released once the default is back.
+            Dim bullseyeCursor As Cursor = Me.Cursor
             Me.Cursor = Cursors.Default
+            bullseyeCursor.Dispose()
             ' Released over this dialog: nothing is selected, polling stops and the dialog stays
             ' open.
             If lasthWnd.Equals(Me.Handle) Then

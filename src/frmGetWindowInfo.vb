@@ -51,7 +51,10 @@ Public Class frmGetWindowInfo
 
         If Not lButtonDown Then
             Timer.Enabled = False
+            ' The bullseye cursor that MouseDown created is released once the default is back.
+            Dim bullseyeCursor As Cursor = Me.Cursor
             Me.Cursor = Cursors.Default
+            bullseyeCursor.Dispose()
 
             If mhCurWin <> Me.Handle Then DrawFrame(mhCurWin)
             ' Reset so the next drag starts with no framed window.

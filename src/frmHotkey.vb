@@ -51,6 +51,7 @@ Public Class frmHotkey
                     DropDownkidokis = True
                     CurrentResult.KeyDescription = "KeyCode " & CStr(e.KeyCode)
                     cboKeys.Items(0) = CurrentResult.KeyDescription
+                    DropDownkidokis = False
                 End If
                 e.Handled = True
         End Select
@@ -73,8 +74,13 @@ Public Class frmHotkey
         cboKeys.Items.AddRange(System.Enum.GetNames(GetType(Keys)))
         If Not mDefault Is Nothing Then
             ' The CheckedChanged and SelectedIndexChanged handlers copy these values into
-            ' CurrentResult. If the key code has no enum name, no item gets selected.
+            ' CurrentResult. If the key code has no enum name, no item gets selected, so the key
+            ' is copied here.
             cboKeys.SelectedItem = System.Enum.GetName(GetType(Keys), mDefault.KeyCode)
+            If cboKeys.SelectedIndex < 0 Then
+                CurrentResult.KeyCode = mDefault.KeyCode
+                CurrentResult.KeyDescription = "KeyCode " & CStr(mDefault.KeyCode)
+            End If
             chkStrg.Checked = mDefault.Strg
             chkAlt.Checked = mDefault.Alt
             chkShift.Checked = mDefault.Shift

@@ -1,6 +1,6 @@
 Public Class HotkeyTests
     <Fact>
-    Public Sub GetHotKey_TakesTheKeyWithTheModifiersHeld_AndCancelGivesNothing()
+    Public Sub GetHotKey_TakesTheKeyWithTheModifiersHeld_KeepsAnUnnamedDefault_AndCancelGivesNothing()
         Dim dlg As New frmHotkey
         AddHandler dlg.Shown, Sub()
                                   Raise(dlg, "OnKeyDown", New KeyEventArgs(Keys.LWin))
@@ -10,6 +10,11 @@ Public Class HotkeyTests
         Dim key = dlg.GetHotKey(frmHotkey.StrucKeyResult.FromString("0101065"))
         Assert.Equal(Keys.F5, key.KeyCode)
         Assert.Equal({True, False, True, True}, {key.Strg, key.Alt, key.Shift, key.Win})
+
+        Dim unnamed As New frmHotkey
+        AddHandler unnamed.Shown, Sub() unnamed.OK_Button.PerformClick()
+        Dim kept = unnamed.GetHotKey(frmHotkey.StrucKeyResult.FromString("1000255"))
+        Assert.Equal("Strg+KeyCode 255 1000255", kept.GetKeyDescription() & " " & kept.GetTheShortString())
 
         Dim cancelled As New frmHotkey
         AddHandler cancelled.Shown, Sub() cancelled.Cancel_Button.PerformClick()
