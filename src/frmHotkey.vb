@@ -48,10 +48,10 @@ Public Class frmHotkey
                     cboKeys.SelectedItem = CurrentResult.KeyDescription
                 Else
                     ' The flag keeps the write to Items(0) from opening the key code prompt.
-                    DropDownkidokis = True
+                    SuppressKeyCodePrompt = True
                     CurrentResult.KeyDescription = "KeyCode " & CStr(e.KeyCode)
                     cboKeys.Items(0) = CurrentResult.KeyDescription
-                    DropDownkidokis = False
+                    SuppressKeyCodePrompt = False
                 End If
                 e.Handled = True
         End Select
@@ -94,22 +94,22 @@ Public Class frmHotkey
         End If
 
     End Function
-    Private DropDownkidokis As Boolean
+    Private SuppressKeyCodePrompt As Boolean
 
     Private Sub cboKeys_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboKeys.SelectedIndexChanged
         Select Case cboKeys.SelectedIndex
             Case 0
-                If Not DropDownkidokis Then
+                If Not SuppressKeyCodePrompt Then
                     ' The flag is set before the prompt because writing Items(0) below can raise
                     ' this handler again with index 0, which would otherwise prompt a second time.
-                    DropDownkidokis = True
+                    SuppressKeyCodePrompt = True
                     Dim mResult As String
                     mResult = InputBox("Bitte geben Sie den KeyCode in dezimaler Schreibweise ein.", "Keycodeeingabe (dezimal)")
 
                     ' A cancelled prompt returns an empty string, which is not numeric, so the
                     ' earlier key code stays unchanged.
                     If Not IsNumeric(mResult) Then
-                        DropDownkidokis = False
+                        SuppressKeyCodePrompt = False
                         Exit Sub
                     End If
                     CurrentResult.KeyCode = CInt(mResult)
@@ -119,7 +119,7 @@ Public Class frmHotkey
                     Exit Sub
                 End If
 
-                DropDownkidokis = False
+                SuppressKeyCodePrompt = False
                 Exit Sub
 
             Case 1
