@@ -71,12 +71,12 @@ Public Class frmGetWindowHandle
         End If
     End Sub
 
-    Private Sub frmMain_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmGetWindowHandle_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Das Formular soll nun wieder in den Hintergrund rücken  
         modAPI.SetTopMost(Me.Handle, False)
     End Sub
 
-    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmGetWindowHandle_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Dieses Formular soll sich final im Vordergrund befinden
         modAPI.SetTopMost(Me.Handle, True)
     End Sub

@@ -3,11 +3,11 @@ Public Class frmGetWindowInfo
     Private Result As New StrucWindowInformation
     Private mhCurWin As IntPtr
 
-    Private Sub frmMain_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmGetWindowInfo_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         SetTopMost(Me.Handle, False)
     End Sub
 
-    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmGetWindowInfo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         SetTopMost(Me.Handle, True)
     End Sub
 
