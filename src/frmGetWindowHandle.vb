@@ -28,27 +28,27 @@ Public Class frmGetWindowHandle
         ' Der Einsprungpunkt ist das PictureBox-MouseDown-Event
 
         Dim X, Y As Integer
-        Dim sRet As IntPtr
+        Dim curhWnd As IntPtr
         Dim r As Boolean
         GetMousePos(X, Y)        'Mausposition ermitteln
-        sRet = WindowFromPoint(X, Y)
+        curhWnd = WindowFromPoint(X, Y)
 
         'Wir bekommen hier ein Fenster, welches auch aus vielen Unterfenster bestehen kann.
         'Orientieren uns an dem verschachtelten Fenster und verfolgen das Elternfenster.
-        sRet = GetParentHwnd(sRet)
+        curhWnd = GetParentHwnd(curhWnd)
 
         'Den größtmöglichen Rahmen um das Massiv der Fenster zeichnen.
-        If Not sRet.Equals(lasthWnd) Then
+        If Not curhWnd.Equals(lasthWnd) Then
             ' The dialog itself is never framed, so it needs no erasing; every other handle gets a
             ' second DrawFrame before the pointer moves on.
             If Not lasthWnd.Equals(Me.Handle) Then
                 DrawFrame(lasthWnd)    'Alten Rahmen entfernen.
             End If
-            If Not sRet.Equals(Me.Handle) Then
-                DrawFrame(sRet)    'Neuen Rahmen zeichnen.
+            If Not curhWnd.Equals(Me.Handle) Then
+                DrawFrame(curhWnd)    'Neuen Rahmen zeichnen.
             End If
         End If
-        lasthWnd = sRet         'Merken als das letzte Fenster.
+        lasthWnd = curhWnd         'Merken als das letzte Fenster.
 
         ' Key code 1 is the left mouse button; a result of 0 means it is up, which ends the drag.
         r = GetAsyncKeyState(1) = 0     'Kontrolle, ob die Maustaste immer noch gedrückt ist.
