@@ -2,12 +2,9 @@ Public Class frmGetWindowHandle
     Private lasthWnd As IntPtr 'die letzte Fensterhandle
 
     Public Function GetHwnd() As IntPtr
-        Dim ret As Integer
-        ret = Me.ShowDialog()
-
         ' For IntPtr, Nothing is IntPtr.Zero, so the caller gets Zero on Cancel or when the title
         ' bar closes the dialog.
-        If ret = Windows.Forms.DialogResult.Cancel Then Return Nothing
+        If Me.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Return Nothing
         Return lasthWnd
     End Function
 
@@ -29,7 +26,6 @@ Public Class frmGetWindowHandle
 
         Dim X, Y As Integer
         Dim curhWnd As IntPtr
-        Dim r As Boolean
         GetMousePos(X, Y)        'Mausposition ermitteln
         curhWnd = WindowFromPoint(X, Y)
 
@@ -50,9 +46,9 @@ Public Class frmGetWindowHandle
         End If
         lasthWnd = curhWnd         'Merken als das letzte Fenster.
 
-        ' Key code 1 is the left mouse button; a result of 0 means it is up, which ends the drag.
-        r = GetAsyncKeyState(1) = 0     'Kontrolle, ob die Maustaste immer noch gedrückt ist.
-        If r Then           'Maustaste ist nicht mehr gedrückt
+        ' A result of 0 means the left button is up, which ends the drag.
+        'Kontrolle, ob die Maustaste immer noch gedrückt ist.
+        If GetAsyncKeyState(VK_LBUTTON) = 0 Then           'Maustaste ist nicht mehr gedrückt
             Timer.Enabled = False
             ' The bullseye cursor that MouseDown created is released once the default is back.
             Dim bullseyeCursor As Cursor = Me.Cursor
