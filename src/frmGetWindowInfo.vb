@@ -26,12 +26,12 @@ Public Class frmGetWindowInfo
 
         nCurWin = WindowFromPoint(wx, wy)
 
-        Dim nNewCurWin As IntPtr = GetParentHwnd(nCurWin)
+        Dim nParentWin As IntPtr = GetParentHwnd(nCurWin)
 
         ' Falling back to the parent when it is this form keeps the dialog's own controls from
         ' being picked.
-        If chkOnlyParents.Checked Or nNewCurWin = Me.Handle Then
-            nCurWin = nNewCurWin
+        If chkOnlyParents.Checked Or nParentWin = Me.Handle Then
+            nCurWin = nParentWin
         End If
 
         ' Over this dialog, both fields are shown empty.
@@ -58,7 +58,7 @@ Public Class frmGetWindowInfo
 
             If mhCurWin <> Me.Handle Then DrawFrame(mhCurWin)
             ' Reset so the next drag starts with no framed window.
-            mhCurWin = 0
+            mhCurWin = IntPtr.Zero
 
         End If
 
